@@ -113,6 +113,7 @@ Public Class frmMergeWizard
                 ' never holds zero pages.
                 tabMergeWizard.TabPages.Add(tpAddFiles)
                 tabMergeWizard.TabPages.Remove(tpChooseType)
+                tpAddFiles.Show()
                 If rbExpenditure.Checked = True Then
                     FileType = "Expenditure"
                     lblAddFilesTitle.Text = "Step 2 - Add your Expenditure files:"
@@ -129,6 +130,7 @@ Public Class frmMergeWizard
                 btnNext.Text = "Save File and Exit"
                 tabMergeWizard.TabPages.Add(tpResults)
                 tabMergeWizard.TabPages.Remove(tpAddFiles)
+                tpResults.Show()
                 If FileType = "Expenditure" Then
                     ExpendParser.SortExpendComparisons()
                     LoadBrowserWithVariablesExpenditure()
@@ -148,6 +150,7 @@ Public Class frmMergeWizard
                 ElseIf FileType = "Revenue" Then
                     revParser.SaveRevenueFile()
                 End If
+                Me.Close()
         End Select
     End Sub
 

@@ -1,0 +1,67 @@
+Imports Microsoft.Win32
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the wizard as the program does, in a fresh My Documents (HOME, which the test command
+''' points at a temporary folder), and closes the message boxes it shows.
+''' </summary>
+Module Wizard
+    Public ReadOnly Home As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+    Public ReadOnly Cybelio As String = Path.Combine(Home, "CYBELIO")
+    Public ReadOnly MergeKey As String = "SOFTWARE\VB and VBA Program Settings\CYBELIO\Merge"
+    Public MessageBoxes As Integer
+
+    ''' <summary>
+    ''' Empties My Documents, writes the given files (path relative to it, then lines) and opens the
+    ''' wizard. relaunched marks the run as the copy that the admin restart started.
+    ''' </summary>
+    Public Function Start(relaunched As Boolean, ParamArray files As String()()) As frmMergeWizard
+        For Each entry In Directory.GetFileSystemEntries(Home).Where(Function(f) Not Path.GetFileName(f).StartsWith("."))
+            If Directory.Exists(entry) Then Directory.Delete(entry, True) Else File.Delete(entry)
+        Next
+        For Each f In files
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(Home, f(0))))
+            File.WriteAllLines(Path.Combine(Home, f(0)), f.Skip(1))
+        Next
+        Using key = Registry.CurrentUser.CreateSubKey(MergeKey)
+            key.SetValue("RStop", If(relaunched, "1", ""))
+            key.SetValue("TimeRestarted", Format(TimeOfDay, "Long Time"))
+        End Using
+        Dim form As New frmMergeWizard
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Chooses the file type, goes to step 2 and checks every listed file.
+    ''' </summary>
+    Public Sub ListAndCheck(form As frmMergeWizard, revenue As Boolean)
+        If revenue Then form.rbRevenue.Checked = True Else form.rbExpenditure.Checked = True
+        form.btnNext.PerformClick()
+        For i = 0 To form.clbMergeFiles.Items.Count - 1
+            form.clbMergeFiles.SetItemChecked(i, True)
+        Next
+        form.btnNext.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Runs action while a timer closes each message box it opens, and returns how many there were.
+    ''' </summary>
+    Public Function Answering(action As Action) As Integer
+        MessageBoxes = 0
+        Using closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                            MessageBoxes += 1
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            action()
+        End Using
+        Return MessageBoxes
+    End Function
+End Module

@@ -5,13 +5,12 @@ Imports System.IO
 
 ''' <summary>
 ''' Starts the wizard as the program does, in a fresh My Documents (HOME, which the test command
-''' points at a temporary folder), and closes the message boxes it shows.
+''' points at a temporary folder).
 ''' </summary>
 Module Wizard
     Public ReadOnly Home As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
     Public ReadOnly Cybelio As String = Path.Combine(Home, "CYBELIO")
     Public ReadOnly MergeKey As String = "SOFTWARE\VB and VBA Program Settings\CYBELIO\Merge"
-    Public MessageBoxes As Integer
 
     ''' <summary>
     ''' Empties My Documents, writes the given files (path relative to it, then lines) and opens the
@@ -46,22 +45,4 @@ Module Wizard
         Next
         form.btnNext.Enabled = True
     End Sub
-
-    ''' <summary>
-    ''' Runs action while a timer closes each message box it opens, and returns how many there were.
-    ''' </summary>
-    Public Function Answering(action As Action) As Integer
-        MessageBoxes = 0
-        Using closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub()
-                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                            MessageBoxes += 1
-                                            box.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
-            action()
-        End Using
-        Return MessageBoxes
-    End Function
 End Module

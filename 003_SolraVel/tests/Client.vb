@@ -33,4 +33,15 @@ Module Client
     Public Function Backups(form As frmMain) As ListView
         Return form.Controls.OfType(Of ListView)().Single()
     End Function
+
+    ''' <summary>
+    ''' Starts on ActivityDemo, selects its newest workstation backup and goes on to page 2.
+    ''' </summary>
+    Public Function ToRestorePage() As frmMain
+        Dim form = Start("activitydemo", frmMain.Product.Activity)
+        form.rdoWorkstation.PerformClick()
+        Backups(form).Items(0).Selected = True
+        form.btnNext.PerformClick()
+        Return form
+    End Function
 End Module

@@ -49,10 +49,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub RestoreSucceedsAndExits()
-        Dim form = Start("activitydemo", frmMain.Product.Activity)
-        form.rdoWorkstation.PerformClick()
-        Backups(form).Items(0).Selected = True
-        form.btnNext.PerformClick()
+        Dim form = ToRestorePage()
         Assert.Equal(1, Answering(Sub() form.btnRestore.PerformClick()))
         Assert.Equal(100, form.pbRestore.Value)
         Assert.Equal("Task Completed!", form.lblRestStepProgress.Text)
@@ -61,10 +58,7 @@ Public Class ClientTests
 
     <Fact>
     Public Sub AFailedRestoreShowsTheMessageAndReturnsToPageOne()
-        Dim form = Start("activitydemo", frmMain.Product.Activity)
-        form.rdoWorkstation.PerformClick()
-        Backups(form).Items(0).Selected = True
-        form.btnNext.PerformClick()
+        Dim form = ToRestorePage()
         SetField(form, "Selected_DiskKey", "9999")
         Assert.Equal(1, Answering(Sub() form.btnRestore.PerformClick()))
         Assert.False(form.pnlRestore.Visible)

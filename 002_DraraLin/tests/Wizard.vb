@@ -35,11 +35,18 @@ Module Wizard
     End Function
 
     ''' <summary>
-    ''' Chooses the file type, goes to step 2 and checks every listed file.
+    ''' Chooses the file type and goes to step 2, where the files are listed.
     ''' </summary>
-    Public Sub ListAndCheck(form As frmMergeWizard, revenue As Boolean)
+    Public Sub List(form As frmMergeWizard, revenue As Boolean)
         If revenue Then form.rbRevenue.Checked = True Else form.rbExpenditure.Checked = True
         form.btnNext.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the files and checks every one.
+    ''' </summary>
+    Public Sub ListAndCheck(form As frmMergeWizard, revenue As Boolean)
+        List(form, revenue)
         For i = 0 To form.clbMergeFiles.Items.Count - 1
             form.clbMergeFiles.SetItemChecked(i, True)
         Next

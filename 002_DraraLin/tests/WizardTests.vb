@@ -40,8 +40,7 @@ Public Class WizardTests
     <Fact>
     Public Sub StepTwoListsFilesAndFlagsRepeats()
         Dim form = Start(True, {"RevA.txt", "100-5120-000,1"}, {"CYBELIO\RevB.txt", "100-5120-000,1"}, {"CYBELIO\ExpendC.txt", "h"})
-        form.rbRevenue.Checked = True
-        form.btnNext.PerformClick()
+        List(form, True)
         Assert.True(form.tabMergeWizard.TabPages.Contains(form.tpAddFiles))
         Assert.Equal(2, form.clbMergeFiles.Items.Count)
         Assert.Contains("reva.txt", form.clbMergeFiles.Items(1).ToString())
@@ -54,8 +53,7 @@ Public Class WizardTests
     <Fact>
     Public Sub DroppedFilesAreCheckedForPrefixAndRepeats()
         Dim form = Start(True, {"Drop\RevD.txt", "x"}, {"Drop\ExpendE.txt", "x"})
-        form.rbRevenue.Checked = True
-        form.btnNext.PerformClick()
+        List(form, True)
         Dim drop = Sub(name As String)
                        Dim data As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(Home, "Drop", name)})
                        form.GetType().GetMethod("CLbmergefiles_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
@@ -72,8 +70,7 @@ Public Class WizardTests
     <Fact>
     Public Sub ClearEmptiesTheListAndCollection()
         Dim form = Start(True, {"RevA.txt", "x"})
-        form.rbRevenue.Checked = True
-        form.btnNext.PerformClick()
+        List(form, True)
         Assert.NotEmpty(form.MergeCollection)
         form.btnClear.PerformClick()
         Assert.Empty(form.clbMergeFiles.Items)

@@ -31,9 +31,8 @@ EPOCH = datetime.datetime(1900, 1, 1)
 
 
 def connect(path):
-    db = sqlite3.connect(path, timeout=10, isolation_level=None, check_same_thread=False,
-                         detect_types=sqlite3.PARSE_DECLTYPES)
-    return db
+    return sqlite3.connect(path, timeout=10, isolation_level=None, check_same_thread=False,
+                           detect_types=sqlite3.PARSE_DECLTYPES)
 
 
 def prepare(data):

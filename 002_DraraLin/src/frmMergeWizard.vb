@@ -33,8 +33,8 @@ Public Class frmMergeWizard
     Public Shared Property Revenue5120s As String
     Public Shared Property Revenue5600 As String
     ''' <summary>
-    ''' Each entry is matched to a list box line by file name only, so this list and clbMergeFiles
-    ''' must be filled and cleared together.
+    ''' Each entry is matched to a list box line by its date and file name, so this list and
+    ''' clbMergeFiles must be filled and cleared together.
     ''' </summary>
     Public Property MergeCollection As New List(Of FileClass)
     Public Property IEFooterPrevious As String
@@ -301,7 +301,7 @@ Public Class frmMergeWizard
         rkeyCur = Registry.CurrentUser.OpenSubKey("SOFTWARE", True) 'Get "software" registery key in the hkey_current_user directory.
         rkeyTemp = rkeyCur.OpenSubKey(MyKey, True) 'Get/create VB and VBA Program Settings\CYBELIO\Merge key in hkey_current_user\registery key software.
         If rkeyTemp Is Nothing Then
-            rkeyCur.CreateSubKey(MyKey, True)
+            rkeyCur.CreateSubKey(MyKey, True).Close()
         End If
         rkeyTemp = rkeyCur.OpenSubKey(MyKey, True) 'reopen rkeyTemp
         ' A missing value reads as an empty string, which counts as no flag.
@@ -338,6 +338,8 @@ Public Class frmMergeWizard
                 End If
             End If
         End If
+        rkeyTemp.Close()
+        rkeyCur.Close()
 
         'Set paths for common directories to be searched.
         Globals.Paths.MyDocumentsPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -556,11 +558,13 @@ Public Class frmMergeWizard
 
         'Get the checkedlist items and compare them to the items in lists. 
         For intcount = 0 To MergeCollection.Count - 1
+            ' The entry's own date-and-name line, built as the list builds it.
+            Dim datex = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(intcount).FileDate)
+            Dim strAllname = datex.PadLeft(25, " ") & Space(35 - Len(datex)) & LCase(MergeCollection(intcount).FileName).PadRight(25, " ")
             For intcount1 = 0 To clbMergeFiles.CheckedItems.Count - 1
 
-                ' The match is a case-insensitive substring test on the list line, so a checked
-                ' line selects every entry whose file name appears inside it.
-                If LCase(clbMergeFiles.CheckedItems(intcount1).contains(LCase(MergeCollection(intcount).FileName))) = True Then
+                ' A checked line selects only the entries whose date and name make that same line.
+                If clbMergeFiles.CheckedItems(intcount1) = strAllname Then
                     MergeCollection(intcount).Selected = True
                 End If
 
@@ -657,7 +661,7 @@ Public Class frmMergeWizard
             If rkeyCur Is Nothing Then
                 Exit Sub
             End If
-            rkeyTemp = rkeyCur.OpenSubKey(strKey, True)
+            rkeyTemp = rkeyCur.CreateSubKey(strKey) 'opens the page setup key, or creates it where the account has none.
 
             'Store values, only the first time so the originals are kept.
             If Not IsRegistryModified Then
@@ -746,7 +750,7 @@ Public Class frmMergeWizard
         Dim sFunctionName As String = "btnClear_Click"
 
         ' Both are cleared together because checked lines are matched back to MergeCollection by
-        ' file name.
+        ' date and file name.
         clbMergeFiles.Items.Clear()
         MergeCollection.Clear()
 

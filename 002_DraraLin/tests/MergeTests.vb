@@ -21,6 +21,17 @@ Public Class MergeTests
     End Sub
 
     <Fact>
+    Public Sub OnlyTheCheckedOfTwoFilesWithOneNameIsMerged()
+        Dim form = Start(True, {"CYBELIO\a\Rev1.txt", "100-5120-000,10"}, {"CYBELIO\b\Rev1.txt", "100-5120-000,99"}, {"CYBELIO\Rev2.txt", "100-5600-000,5"})
+        File.SetLastWriteTime(Path.Combine(Cybelio, "a", "Rev1.txt"), #1/1/2001#)
+        ListAndCheck(form, True)
+        form.clbMergeFiles.SetItemChecked(form.clbMergeFiles.Items.Cast(Of String).ToList().FindIndex(Function(l) l.Contains(",2001")), False)
+        Assert.Equal(0, Answering(Sub() form.btnNext.PerformClick()))
+        Assert.Equal(CDec(99), CDec(frmMergeWizard.Revenue5120s))
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub TwoExpenditureFilesAreMergedAndSavedWithTheHeader()
         Dim form = Start(True, {"CYBELIO\Expend1.txt", "District 100 expenditures", "100-5600-000,5", "100-5210-000,10"},
                               {"CYBELIO\Expend2.txt", "District 100 expenditures again", "100-5299-000,2.5", "100-5300-000,7"})

@@ -100,4 +100,17 @@ Public Class WizardTests
             Assert.Equal("&u&b&d", key.GetValue("footer"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PrintMakesTheMissingPageSetupKey()
+        Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\Microsoft\Internet Explorer\PageSetup", False)
+        Dim form = Start(True, {"RevA.txt", "100-5120-000,1"})
+        ListAndCheck(form, True)
+        form.btnNext.PerformClick()
+        Assert.IsType(Of NotImplementedException)(Record.Exception(Sub() form.btnPrint.PerformClick()))
+        Using key = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Internet Explorer\PageSetup")
+            Assert.Equal("", key.GetValue("header"))
+        End Using
+        form.btnClose.PerformClick()
+    End Sub
 End Class

@@ -123,7 +123,7 @@ Public Class ServiceRequests
 
             'Lock Down Section
             If ProdType = 3 Or ProdType = 2 Then
-                sendLockDownNotification(CatKey)
+                If Not sendLockDownNotification(CatKey) Then Throw New Exception("Users could not be notified of the lockdown.")
                 Dim DosWaitCount As Integer = 0
                 ' Both step sizes divide 100 evenly, so the count lands exactly on 100 and the
                 ' loop ends. A step that does not divide 100 would skip past it and never stop.
@@ -141,7 +141,7 @@ Public Class ServiceRequests
 
                 End While
 
-                sendLockDownCommand(CatKey)
+                If Not sendLockDownCommand(CatKey) Then Throw New Exception("The catalog could not be locked down.")
 
 
             End If
@@ -167,7 +167,7 @@ Public Class ServiceRequests
                 TrackCompletion(ReqKey, True, errorMsg, "Restoring Database")
 
                 'Lock Down Release SEction
-                If ProdType = 3 Or ProdType = 2 Then sendLockDownRelease(CatKey)
+                If (ProdType = 3 Or ProdType = 2) AndAlso Not sendLockDownRelease(CatKey) Then errorMsg &= vbNewLine & "The lockdown could not be released."
 
             End Using
             ' Callers judge failure by errorMsg, not by a return value. Any message longer than
@@ -176,9 +176,11 @@ Public Class ServiceRequests
             If Len(errorMsg) > 2 Then Return False
         Catch ex As SqlException
             errorMsg = "Failed to send request to service database." & vbNewLine & vbNewLine & ex.Message
+            If ProdType = 3 Or ProdType = 2 Then sendLockDownRelease(CatKey)
             Return False
         Catch ex As Exception
             errorMsg = "Failed to send request to service database." & vbNewLine & vbNewLine & ex.Message
+            If ProdType = 3 Or ProdType = 2 Then sendLockDownRelease(CatKey)
             Return False
         End Try
 
@@ -210,7 +212,7 @@ Public Class ServiceRequests
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
                 ' pb is False, so a sync raises no progress events.
-                TrackCompletion(ReqKey, False, errorMsg)
+                If Not TrackCompletion(ReqKey, False, errorMsg) Then Return False
 
             End Using
         Catch ex As SqlException
@@ -242,10 +244,10 @@ Public Class ServiceRequests
                     command.ExecuteNonQuery()
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
-                ' errorMsg is omitted, so a failure or timeout of this request is not reported to
-                ' the caller.
-                TrackCompletion(ReqKey, True, , "Notifying Users")
+                ' A failure or timeout of this request comes back as False.
+                ST = TrackCompletion(ReqKey, True, , "Notifying Users")
             End Using
+            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception
@@ -269,8 +271,9 @@ Public Class ServiceRequests
                     command.ExecuteNonQuery()
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
-                TrackCompletion(ReqKey, True, , "Finishing Lockdown")
+                ST = TrackCompletion(ReqKey, True, , "Finishing Lockdown")
             End Using
+            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception
@@ -294,8 +297,9 @@ Public Class ServiceRequests
                     command.ExecuteNonQuery()
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
-                TrackCompletion(ReqKey, True, , "Releasing Lockdown")
+                ST = TrackCompletion(ReqKey, True, , "Releasing Lockdown")
             End Using
+            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception

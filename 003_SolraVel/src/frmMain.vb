@@ -15,7 +15,7 @@ Public Class frmMain
     Public Const FTPHost As String = "ftp://ftp1.example/Test"
     Public Const FTPPort As Integer = 21
     Public Const FTPUser As String = "ftp.test"
-    Public Const FTPPass As String = "YOUR_FTP_PASSWORD"
+    Public Shared ReadOnly FTPPass As String = ConfigurationManager.AppSettings("FTPPass")
     Public Const TrendsPath As String = "C:\Program Files (x86)\CYBELIO\Trends 2000\Trends.exe"
     Public Const ActivityPath As String = "C:\Program Files (x86)\CYBELIO\Activity Fund.Net\AF_Main.exe"
     Public Const TreasuryPathNEW As String = "C:\Program Files (x86)\CYBELIO\Treasury\Treasury.exe"
@@ -148,12 +148,12 @@ Public Class frmMain
     End Property
     Public ReadOnly Property CatalogConnectionString As String
         Get
-            Return "Data Source=" & Me.LocalHost & ";Initial Catalog=" & p_Catalog & ";User ID=SA;Password=YOUR_SQL_PASSWORD;"
+            Return "Data Source=" & Me.LocalHost & ";Initial Catalog=" & p_Catalog & ";" & ConfigurationManager.AppSettings("SqlLogin")
         End Get
     End Property
     Public ReadOnly Property ServiceConnectionString As String
         Get
-            Return "Data Source=" & Me.LocalHost & ";Initial Catalog=CYBELIOService;User ID=SA;Password=YOUR_SQL_PASSWORD;"
+            Return "Data Source=" & Me.LocalHost & ";Initial Catalog=CYBELIOService;" & ConfigurationManager.AppSettings("SqlLogin")
         End Get
     End Property
 #End Region
@@ -227,11 +227,13 @@ Public Class frmMain
                     path = path & " -Action:" & CInt(p_Action) & " -Product:" & CInt(p_ProductType) & " -Locked:0 -Cloud:" & strParseCloud
                     Shell(path, AppWinStyle.NormalFocus)
                     Windows.Forms.Application.Exit()
+                    Exit Sub
                 Else
                     SetPage3()
                 End If
 
             End If
+            Me.Show()
             Exit Try
         Catch exAs As Exception
             MsgBox(exAs.Message)
@@ -271,7 +273,7 @@ Public Class frmMain
                     Else
                         Dim strChangeFile = "\\database1.example\Exports\Trends\" & p_SchoolNumber & "\050\ChangeList_" & Me.Catalog & "_" & DateTime.Now.ToString("yyyyMMdd") & ".txt"
                         If IO.File.Exists(strChangeFile) Then
-                            IO.File.Copy(strChangeFile, "X:\OutBound\ChangeList_" & Me.Catalog & "_" & DateTime.Now.ToString("yyyyMMdd") & ".txt")
+                            IO.File.Copy(strChangeFile, "X:\OutBound\ChangeList_" & Me.Catalog & "_" & DateTime.Now.ToString("yyyyMMdd") & ".txt", True)
                             MsgBox("A change log of what all was entered was saved to your browser.", MsgBoxStyle.Information, "Restoration")
                         Else
                             MsgBox("A change log of what all was entered was placed in your cloud bridge directory.", MsgBoxStyle.Information, "Restoration")
@@ -285,6 +287,8 @@ Public Class frmMain
                 errorRestoring = True
                 Call TearDownPage2()
             End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Restoration")
         Finally
             Page2Helper(False)
             restoreIsNow.Dispose()
@@ -350,7 +354,7 @@ Public Class frmMain
     End Sub
 
     Private Function GetStarted() As Boolean
-        ParseCommandLineArgs()
+        If Not ParseCommandLineArgs() Then Return False
 
         If p_killProcess <> "" Then
             Call KillApp(p_killProcess)
@@ -629,6 +633,7 @@ Public Class frmMain
             End Using
         Catch ex As Exception
             MsgBox(Err.Description & Err.Number)
+            Return False
         End Try
         Return True
     End Function

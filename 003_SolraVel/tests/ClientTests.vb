@@ -82,6 +82,12 @@ Public Class ClientTests
         Dim locked = Start("activitydemo", frmMain.Product.Activity, locked:=True)
         Assert.StartsWith("An override code is required", locked.lblError.Text)
         Assert.True(locked.btnAdmin.Visible)
+        Using cancel As New Timer With {.Interval = 100}
+            AddHandler cancel.Tick, Sub() Application.OpenForms.OfType(Of frmUnlock)().FirstOrDefault()?.btnCancel.PerformClick()
+            cancel.Start()
+            locked.btnAdmin.PerformClick()
+        End Using
+        Assert.True(locked.Visible)
         Answering(Sub() locked.Close())
         Dim unreachable = Start("activitydemo", frmMain.Product.Activity, host:="127.0.0.1,1")
         Assert.StartsWith("Could not connect to SQL host", unreachable.lblError.Text)

@@ -31,6 +31,19 @@ Public Class ServiceRequestsTests
     End Sub
 
     <Fact>
+    Public Sub WithoutALockdownNoRestoreIsSentAndTheLockdownIsReleased()
+        Dim service = Requests()
+        service.ProdType = frmMain.Product.Treasury
+        Dim errorMsg As String = ""
+        Assert.False(service.SendRestorationReq(frmMain.BackupTypes.Workstation, "5", 99, errorMsg, Now))
+        Assert.EndsWith("Users could not be notified of the lockdown.", errorMsg)
+        Using db As New SqlClient.SqlConnection(service.SQLConn)
+            db.Open()
+            Assert.Equal(9022, CInt(New SqlClient.SqlCommand("SELECT RQID_TYPE FROM REQUESTS WHERE REQ_AUTOINC_KEY = (SELECT MAX(REQ_AUTOINC_KEY) FROM REQUESTS)", db).ExecuteScalar()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithNoServerTheRequestFails()
         Dim errorMsg As String = ""
         Assert.False(Requests("127.0.0.1,1").SendSynchronizationReq(1, errorMsg))

@@ -245,9 +245,8 @@ Public Class ServiceRequests
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
                 ' A failure or timeout of this request comes back as False.
-                ST = TrackCompletion(ReqKey, True, , "Notifying Users")
+                If Not TrackCompletion(ReqKey, True, , "Notifying Users") Then Return False
             End Using
-            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception
@@ -271,9 +270,8 @@ Public Class ServiceRequests
                     command.ExecuteNonQuery()
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
-                ST = TrackCompletion(ReqKey, True, , "Finishing Lockdown")
+                If Not TrackCompletion(ReqKey, True, , "Finishing Lockdown") Then Return False
             End Using
-            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception
@@ -297,9 +295,8 @@ Public Class ServiceRequests
                     command.ExecuteNonQuery()
                 End Using
                 GetLastReqKey(ReqKey, SQLConnection1)
-                ST = TrackCompletion(ReqKey, True, , "Releasing Lockdown")
+                If Not TrackCompletion(ReqKey, True, , "Releasing Lockdown") Then Return False
             End Using
-            Return ST
         Catch ex As SqlException
             Return False
         Catch ex As Exception

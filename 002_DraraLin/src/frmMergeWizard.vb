@@ -167,9 +167,9 @@ Public Class frmMergeWizard
 
     End Sub
 
-    Private Sub CLbMergeFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles clbMergeFiles.SelectedIndexChanged
+    Private Sub clbMergeFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles clbMergeFiles.SelectedIndexChanged
 
-        Dim sFunctionName As String = "CLbMergeFiles_SelectedIndexChanged"
+        Dim sFunctionName As String = "clbMergeFiles_SelectedIndexChanged"
 
         ' A merge needs at least two files, so one checked file leaves Next disabled.
         If clbMergeFiles.CheckedItems.Count > 1 Then
@@ -180,9 +180,9 @@ Public Class frmMergeWizard
 
     End Sub
 
-    Private Sub CLbmergefiles_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop, clbMergeFiles.DragDrop, tpAddFiles.DragDrop
+    Private Sub clbMergeFiles_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop, clbMergeFiles.DragDrop, tpAddFiles.DragDrop
 
-        Dim sFunctionName As String = "CLbmergefiles_DragDrop"
+        Dim sFunctionName As String = "clbMergeFiles_DragDrop"
 
         'List Box Source
         For Each strAllPath As String In e.Data.GetData(DataFormats.FileDrop, True)
@@ -200,13 +200,13 @@ Public Class frmMergeWizard
                 MergeCollection.Add(ExpenditureFiles)
 
                 'add prefix to file name, get spacing from filedate. Must be last item!
-                Dim strDate001 As String = String.Format("{0:MMM dd,yyyy hh:mm tt}", ExpenditureFiles.FileDate)
+                Dim strFileDate As String = String.Format("{0:MMM dd,yyyy hh:mm tt}", ExpenditureFiles.FileDate)
                 Dim strFileName As String = LCase(ExpenditureFiles.FileName).PadRight(25, " ")
-                Dim strDate002 As String = strDate001.PadLeft(25, " ")
+                Dim strDate As String = strFileDate.PadLeft(25, " ")
                 ' With a 20-character date, the date is padded to 25 and followed by 15 spaces, so
                 ' the file name starts at column 40 and the lines align.
-                Dim intPad As Integer = 35 - Len(strDate001)
-                Dim strAllName As String = strDate002 & Space(intPad) & strFileName
+                Dim intPad As Integer = 35 - Len(strFileDate)
+                Dim strAllName As String = strDate & Space(intPad) & strFileName
 
                 ' Exit Sub abandons every remaining file in the same drop, not just this one.
                 If LCase(ExpenditureFiles.FileName).Substring(0, 3) <> "exp" Then
@@ -242,11 +242,11 @@ Public Class frmMergeWizard
                 MergeCollection.Add(RevenueFiles)
 
                 'add prefix to file name, get spacing from filedate. Must be last item!
-                Dim strDate001 As String = String.Format("{0:MMM dd,yyyy hh:mm tt}", RevenueFiles.FileDate)
+                Dim strFileDate As String = String.Format("{0:MMM dd,yyyy hh:mm tt}", RevenueFiles.FileDate)
                 Dim strFileName As String = LCase(RevenueFiles.FileName).PadRight(25, " ")
-                Dim strDate002 As String = strDate001.PadLeft(25, " ")
-                Dim intPad As Integer = 35 - Len(strDate001)
-                Dim strAllName As String = strDate002 & Space(intPad) & strFileName
+                Dim strDate As String = strFileDate.PadLeft(25, " ")
+                Dim intPad As Integer = 35 - Len(strFileDate)
+                Dim strAllName As String = strDate & Space(intPad) & strFileName
 
                 If LCase(RevenueFiles.FileName).Substring(0, 3) <> "rev" Then
                     MsgBox("This file is not a Revenue file.")
@@ -268,7 +268,7 @@ Public Class frmMergeWizard
 
     End Sub
 
-    Private Sub CLbmergefiles_dragenter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter, clbMergeFiles.DragEnter, tpAddFiles.DragEnter
+    Private Sub clbMergeFiles_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter, clbMergeFiles.DragEnter, tpAddFiles.DragEnter
         ' Only dropped files are accepted; any other drag data shows the no-entry cursor.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             'allow copy, display a small + cursor
@@ -280,18 +280,18 @@ Public Class frmMergeWizard
     End Sub
 
     ' Things to do after the form loads
-    Private Sub FRmMergeWizard_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMergeWizard_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'This sub will:
         ' 1. Set paths for directories likely to contain files to be merged.
         ' 2. Set Registry key for pausing at program exit.
 
-        Dim sFunctionName As String = "FRmMergeWizard_Load"
+        Dim sFunctionName As String = "frmMergeWizard_Load"
 
         Dim rkeyCur As RegistryKey
         Dim rkeyTemp As RegistryKey
         Dim strRegStop As String
         Dim strTimeRestarted As String
-        Dim strRegCurTime As Date
+        Dim dtRegCurTime As Date
         Dim p As New Process 'create process variable to start and stop processes.
         Globals.MyApp = "CYBELIO OCAS Wizard.exe"
         Dim MyKey As String = "VB and VBA Program Settings\CYBELIO\Merge" 'path to registry container pause everything key.
@@ -307,14 +307,14 @@ Public Class frmMergeWizard
         ' A missing value reads as an empty string, which counts as no flag.
         strRegStop = rkeyTemp.GetValue("RStop", "") 'check for "RStop" string value, if doesn't exist assign value of ""
         strTimeRestarted = rkeyTemp.GetValue("TimeRestarted", "") 'check for "TimeRestarted" string value, if doesn't exist assign value of ""
-        strRegCurTime = Format(TimeOfDay, "Long Time")
+        dtRegCurTime = Format(TimeOfDay, "Long Time")
 
         ' Non-admin runs skip the whole restart logic.
         If WinAPI.IsAdmin() = True Then
             ' No flag yet. Set it, record the time, and relaunch through explorer.exe.
             If strRegStop <> "1" Then 'no pause everything in registery already. first time running on computer.
                 rkeyTemp.SetValue("RStop", 1) 'set key pause everything to true/yes
-                rkeyTemp.SetValue("TimeRestarted", strRegCurTime) 'set time restarted key
+                rkeyTemp.SetValue("TimeRestarted", dtRegCurTime) 'set time restarted key
                 p.StartInfo.FileName = System.IO.Path.Combine(Environment.GetEnvironmentVariable("windir"), "explorer.exe")
                 p.StartInfo.Verb = "" 'use instead of doing admin
                 p.StartInfo.Arguments = MyApp
@@ -325,9 +325,9 @@ Public Class frmMergeWizard
                 ' A flag older than 25 seconds is treated as stale and the relaunch happens again.
                 ' A newer one means this is the relaunched copy, so the flag is cleared and the
                 ' run continues.
-                If strRegCurTime.AddSeconds(-25) > strTimeRestarted Then 'there is a pause already, has it been more than 25 seconds? If yes,
+                If dtRegCurTime.AddSeconds(-25) > strTimeRestarted Then 'there is a pause already, has it been more than 25 seconds? If yes,
                     rkeyTemp.SetValue("RStop", 1) 'set key pause everything to true/yes
-                    rkeyTemp.SetValue("TimeRestarted", strRegCurTime) 'set time restarted key
+                    rkeyTemp.SetValue("TimeRestarted", dtRegCurTime) 'set time restarted key
                     p.StartInfo.FileName = System.IO.Path.Combine(Environment.GetEnvironmentVariable("windir"), "explorer.exe")
                     p.StartInfo.Verb = "" 'use instead of doing admin
                     p.StartInfo.Arguments = MyApp
@@ -377,15 +377,15 @@ Public Class frmMergeWizard
 
     End Sub
 
-    Private Sub FRmMergeWizard_unload(sender As Object, e As EventArgs) Handles MyBase.FormClosed
+    Private Sub frmMergeWizard_FormClosed(sender As Object, e As EventArgs) Handles MyBase.FormClosed
         RevertRegSettings()
     End Sub
 
-    Private Sub RBExpenditure_CheckedChanged(sender As Object, e As EventArgs) Handles rbExpenditure.CheckedChanged
+    Private Sub rbExpenditure_CheckedChanged(sender As Object, e As EventArgs) Handles rbExpenditure.CheckedChanged
         btnNext.Enabled = True
     End Sub
 
-    Private Sub RBRevenue_CheckedChanged(sender As Object, e As EventArgs) Handles rbRevenue.CheckedChanged
+    Private Sub rbRevenue_CheckedChanged(sender As Object, e As EventArgs) Handles rbRevenue.CheckedChanged
         btnNext.Enabled = True
     End Sub
 
@@ -428,16 +428,16 @@ Public Class frmMergeWizard
         'Add files to Checkedlistbox.
         For i = 0 To MergeCollection.Count - 1
             Dim duplicate As Boolean = False
-            Dim datex = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(i).FileDate)
-            Dim namex = MergeCollection(i).FileName
+            Dim strFileDate = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(i).FileDate)
+            Dim strFileName = MergeCollection(i).FileName
             ' Every entry is reset here, including entries left from earlier calls, so earlier
             ' ticks do not carry over.
             MergeCollection(i).Selected = False
 
-            namex = LCase(namex)
-            Dim intPad As Integer = 35 - Len(datex)
-            Dim strName As String = namex.PadRight(25, " ")
-            Dim strDate As String = datex.PadLeft(25, " ")
+            strFileName = LCase(strFileName)
+            Dim intPad As Integer = 35 - Len(strFileDate)
+            Dim strName As String = strFileName.PadRight(25, " ")
+            Dim strDate As String = strFileDate.PadLeft(25, " ")
             Dim strAllname = strDate & Space(intPad) & strName
 
             ' The first copy of a date-and-name line is listed, and later copies are flagged. Two
@@ -489,13 +489,13 @@ Public Class frmMergeWizard
         'Add files to Checkedlistbox.
         For i = 0 To MergeCollection.Count - 1
             Dim duplicate As Boolean = False
-            Dim datex = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(i).FileDate)
-            Dim namex = MergeCollection(i).FileName
+            Dim strFileDate = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(i).FileDate)
+            Dim strFileName = MergeCollection(i).FileName
 
-            namex = LCase(namex)
-            Dim intPad As Integer = 35 - Len(datex)
-            Dim strName As String = namex.PadRight(25, " ")
-            Dim strDate As String = datex.PadLeft(25, " ")
+            strFileName = LCase(strFileName)
+            Dim intPad As Integer = 35 - Len(strFileDate)
+            Dim strName As String = strFileName.PadRight(25, " ")
+            Dim strDate As String = strFileDate.PadLeft(25, " ")
             Dim strAllname = strDate & Space(intPad) & strName
 
             For t = 0 To clbMergeFiles.Items.Count - 1
@@ -559,8 +559,8 @@ Public Class frmMergeWizard
         'Get the checkedlist items and compare them to the items in lists. 
         For intcount = 0 To MergeCollection.Count - 1
             ' The entry's own date-and-name line, built as the list builds it.
-            Dim datex = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(intcount).FileDate)
-            Dim strAllname = datex.PadLeft(25, " ") & Space(35 - Len(datex)) & LCase(MergeCollection(intcount).FileName).PadRight(25, " ")
+            Dim strFileDate = String.Format("{0:MMM dd,yyyy hh:mm tt}", MergeCollection(intcount).FileDate)
+            Dim strAllname = strFileDate.PadLeft(25, " ") & Space(35 - Len(strFileDate)) & LCase(MergeCollection(intcount).FileName).PadRight(25, " ")
             For intcount1 = 0 To clbMergeFiles.CheckedItems.Count - 1
 
                 ' A checked line selects only the entries whose date and name make that same line.
@@ -636,7 +636,7 @@ Public Class frmMergeWizard
 
     End Sub
 
-    Private Sub BTnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
+    Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         'Printing a little smarter.
         PrintDialog1.Document = PrintDocument1
         ' Printing goes through wbReportBrowser.ShowPrintDialog, which takes its page header and

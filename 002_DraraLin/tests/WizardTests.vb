@@ -56,7 +56,7 @@ Public Class WizardTests
         List(form, True)
         Dim drop = Sub(name As String)
                        Dim data As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(Home, "Drop", name)})
-                       form.GetType().GetMethod("CLbmergefiles_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                       form.GetType().GetMethod("clbMergeFiles_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
                    End Sub
         Assert.Equal(0, Answering(Sub() drop("RevD.txt")))
         Assert.Equal(1, form.clbMergeFiles.Items.Count)

@@ -235,8 +235,8 @@ Public Class frmMain
             End If
             Me.Show()
             Exit Try
-        Catch exAs As Exception
-            MsgBox(exAs.Message)
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -576,7 +576,7 @@ Public Class frmMain
         Dim arg As String
         Try
             For Each arg In arguments
-                arg = LCase(arg.ToLower)
+                arg = arg.ToLower
                 If arg.StartsWith("-host:") Then
                     p_Host = arg.Replace("-host:", "")
                 ElseIf arg.StartsWith("-catalog:") Then
@@ -763,7 +763,7 @@ Public Class frmMain
             Me.lblListViewInstruct.Visible = True
 
             ' Set up listview display for backups
-            Call Intitialize_lvBackups()
+            Call Initialize_lvBackups()
 
         Catch
             Return False
@@ -829,7 +829,7 @@ Public Class frmMain
         Return True
     End Function
 
-    Private Sub Intitialize_lvBackups()
+    Private Sub Initialize_lvBackups()
         ' Create the initial visual settings for the listview
         ' control used to view the backups.
 
@@ -893,7 +893,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub listView1_Invalidated(sender As Object, e As InvalidateEventArgs)
+    Private Sub lvBackups_Invalidated(sender As Object, e As InvalidateEventArgs)
         For Each item As ListViewItem In lvBackups.Items
             If item Is Nothing Then
                 Return
@@ -902,7 +902,7 @@ Public Class frmMain
         Next
     End Sub
 
-    Private Sub listView1_ColumnWidthChanged(sender As Object, e As ColumnWidthChangedEventArgs)
+    Private Sub lvBackups_ColumnWidthChanged(sender As Object, e As ColumnWidthChangedEventArgs)
         lvBackups.Invalidate()
     End Sub
 

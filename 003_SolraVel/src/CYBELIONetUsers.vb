@@ -122,18 +122,18 @@ Public Class ServiceRequests
         Try
 
             'Lock Down Section
-            If ProdType = 3 Or ProdType = 2 Then
+            If ProdType = frmMain.Product.Trends Or ProdType = frmMain.Product.Treasury Then
                 If Not sendLockDownNotification(CatKey) Then Throw New Exception("Users could not be notified of the lockdown.")
                 Dim DosWaitCount As Integer = 0
                 ' Both step sizes divide 100 evenly, so the count lands exactly on 100 and the
                 ' loop ends. A step that does not divide 100 would skip past it and never stop.
-                ' ProdType 2 takes 25 steps of 600 ms (about 15 s), and ProdType 3 takes 50 steps
+                ' Treasury takes 25 steps of 600 ms (about 15 s), and Trends takes 50 steps
                 ' (about 30 s), giving users time to act on the warning.
                 While DosWaitCount <> 100
                     RaiseEvent RestoreProcess(Me, DosWaitCount, "Users being notified....", "Lockdown Warning")
                     Threading.Thread.Sleep(600)
                     Application.DoEvents()
-                    If ProdType = 2 Then
+                    If ProdType = frmMain.Product.Treasury Then
                         DosWaitCount = DosWaitCount + 4
                     Else
                         DosWaitCount = DosWaitCount + 2
@@ -167,7 +167,7 @@ Public Class ServiceRequests
                 TrackCompletion(ReqKey, True, errorMsg, "Restoring Database")
 
                 'Lock Down Release SEction
-                If (ProdType = 3 Or ProdType = 2) AndAlso Not sendLockDownRelease(CatKey) Then errorMsg &= vbNewLine & "The lockdown could not be released."
+                If (ProdType = frmMain.Product.Trends Or ProdType = frmMain.Product.Treasury) AndAlso Not sendLockDownRelease(CatKey) Then errorMsg &= vbNewLine & "The lockdown could not be released."
 
             End Using
             ' Callers judge failure by errorMsg, not by a return value. Any message longer than
@@ -176,11 +176,11 @@ Public Class ServiceRequests
             If Len(errorMsg) > 2 Then Return False
         Catch ex As SqlException
             errorMsg = "Failed to send request to service database." & vbNewLine & vbNewLine & ex.Message
-            If ProdType = 3 Or ProdType = 2 Then sendLockDownRelease(CatKey)
+            If ProdType = frmMain.Product.Trends Or ProdType = frmMain.Product.Treasury Then sendLockDownRelease(CatKey)
             Return False
         Catch ex As Exception
             errorMsg = "Failed to send request to service database." & vbNewLine & vbNewLine & ex.Message
-            If ProdType = 3 Or ProdType = 2 Then sendLockDownRelease(CatKey)
+            If ProdType = frmMain.Product.Trends Or ProdType = frmMain.Product.Treasury Then sendLockDownRelease(CatKey)
             Return False
         End Try
 

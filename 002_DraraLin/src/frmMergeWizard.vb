@@ -390,7 +390,6 @@ Public Class frmMergeWizard
     End Sub
 
     Private Sub RevenueAddFiles()
-        Dim strPath As String
         Dim alst As New List(Of String)
 
         'Default Path
@@ -459,7 +458,6 @@ Public Class frmMergeWizard
     End Sub
 
     Private Sub ExpenditureAddFiles()
-        Dim strPath As String
         Dim alst As New List(Of String)
 
         'Add files from multiple directories.

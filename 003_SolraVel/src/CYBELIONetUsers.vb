@@ -231,7 +231,6 @@ Public Class ServiceRequests
     Private Function sendLockDownNotification(ByVal CatalogKey As Integer) As Boolean
         Try
             Dim ReqKey As Integer
-            Dim ST As Boolean
             Using SQLConnection1 As New SqlConnection(SQLConn)
                 SSQL = "INSERT INTO REQUESTS (RQID_TYPE, CAT_Autoinc_key) 
                         values ('9021', @p1)"
@@ -257,7 +256,6 @@ Public Class ServiceRequests
     Private Function sendLockDownCommand(ByVal CatalogKey As Integer) As Boolean
         Try
             Dim ReqKey As Integer
-            Dim ST As Boolean
             Using SQLConnection1 As New SqlConnection(SQLConn)
                 SSQL = "INSERT INTO REQUESTS (RQID_TYPE, CAT_Autoinc_key) 
                         values ('9023', @p1)"
@@ -282,7 +280,6 @@ Public Class ServiceRequests
     Private Function sendLockDownRelease(ByVal CatalogKey As Integer) As Boolean
         Try
             Dim ReqKey As Integer
-            Dim ST As Boolean
             Using SQLConnection1 As New SqlConnection(SQLConn)
                 SSQL = "INSERT INTO REQUESTS (RQID_TYPE, CAT_Autoinc_key) 
                         values ('9022', @p1)"
@@ -317,7 +314,6 @@ Public Class ServiceRequests
     Private Sub GetLastReqKey(ByRef ReqKey As Integer, ByVal m_SQLConnection As SqlConnection)
 
         Try
-            Dim RKey As String
             SSQL = "SELECT @@Identity"
             Using command As New SqlCommand(SSQL, m_SQLConnection)
                 If m_SQLConnection.State <> ConnectionState.Open Then
